@@ -1,0 +1,10 @@
+Public Class frmMain
+
+    ''' <summary>
+    ''' Runs on the UI thread; "Done!" appears only when no exception escapes.
+    ''' </summary>
+    Private Sub btnTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTest.Click
+        SampleQueries.RunSampleQueries()
+        MessageBox.Show("Done!")
+    End Sub
+End Class
