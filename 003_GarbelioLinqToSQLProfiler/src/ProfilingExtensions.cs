@@ -154,7 +154,7 @@ namespace Garbelio.LinqToSQL.Profiler
                     {
                         //missing type or constructor for specified filter type 
                         //use ProfilerFilterDisabled instead so no log entries get written at all
-                        filter = new ProfilerFilterDisabled();
+                        filter = new Filters.ProfilerFilterDisabled();
                     }
                 }
 

@@ -350,7 +350,7 @@ namespace Garbelio.LinqToSQL.Profiler {
                 CurrentFrame.SQLQuery.Value = text;
                 // Captured while the application's call that triggered the query is still on the
                 // stack.
-                CurrentFrame.StackTrace.Value = StackTrace.RetrieveStackTrace();
+                CurrentFrame.StackTrace.Value = JalroZa.StackTrace.RetrieveStackTrace();
             } else if (command.StartsWith("-- @p")) {
                 CurrentFrame.QueryParams.Add(CurrentFrame.GetCData(text));
             } else if (command.StartsWith("-- context")) {
@@ -487,7 +487,7 @@ namespace Garbelio.LinqToSQL.Profiler {
             string planErrorMessage;
             XmlNode planNode = GetExecutionPlan(out planModeUsed, out planErrorMessage);
             CurrentFrame.ExecutionPlan = CurrentFrame.ImportNode(planNode);
-            CurrentFrame.ExecutionPlanMode = planModeUsed;
+            CurrentFrame.ExecutionPlanMode = (JalroZa.ExecutionPlanMode)planModeUsed;
             CurrentFrame.ExecutionPlanError = planErrorMessage;
         }
 

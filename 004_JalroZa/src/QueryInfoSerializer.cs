@@ -3,7 +3,6 @@ namespace JalroZa
     using System;
     using System.Xml.Serialization;
     using System.IO;
-    using JalroZa.Properties;
     using System.Net;
     using System.IO.Compression;
     using System.Net.Cache;

@@ -11,7 +11,7 @@ namespace JalroZa
     /// </summary>
     internal class QueryParameterizer
     {
-        private static Regex _paramParser = new Regex(@"^-- (@[\d\w]+): Input (\w*) \(Size[ ]?=[ ]?(\d+);[ ]?Prec[ ]?=[ ]?(\d+);[ ]?Scale[ ]?=[ ]?(\d+)\) \[(.*)]$",
+        private static Regex _paramParser = new Regex(@"^-- (@[\d\w]+): Input (\w*) \(Size[ ]?=[ ]?(-?\d+);[ ]?Prec[ ]?=[ ]?(\d+);[ ]?Scale[ ]?=[ ]?(\d+)\) \[(.*)]$",
             RegexOptions.Compiled);
         /// <summary>
         /// The leading space is part of the pattern, so a reference directly after "(", "," or at

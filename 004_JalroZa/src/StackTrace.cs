@@ -52,7 +52,7 @@ namespace JalroZa
                 // removed namespaces. If there is no such pair, the input comes back unchanged.
                 if (!lineRemoved && !previousLineRemoved)
                 {
-                    stackTrace = String.Join("\r\n", splitted, i - 1, splitted.Length - i - 1);
+                    stackTrace = String.Join("\r\n", splitted, i - 1, splitted.Length - i + 1);
                     break;
                 }
                 previousLineRemoved = lineRemoved;

@@ -1,0 +1,21 @@
+#!/usr/bin/env bash
+# Builds everything, starts the SQL Server stand-in, runs every test assembly under Mono,
+# stops the stand-in, and ends with the line "N passed, N failed".
+set -u
+cd "$(dirname "$0")"
+export MONO_IOMAP=all
+dotnet build Backend.slnx -nologo -v q -clp:ErrorsOnly || exit 1
+
+packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
+runner="$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
+results=$(mktemp -d)
+status=0
+for assembly in tests/*/bin/Debug/net48/*.Tests.dll; do
+    mono "$runner" "$assembly" -noshadow -xml "$results/$(basename "$assembly").xml" || status=1
+done
+
+count() { cat "$results"/*.xml | grep -o '<assembly [^>]*>' | grep -o " $1=\"[0-9]*\"" | grep -o '[0-9]*' | paste -sd+ | bc; }
+passed=$(count passed)
+failed=$(( $(count failed) + $(count errors) ))
+echo "${passed:-0} passed, ${failed:-0} failed"
+exit $status
