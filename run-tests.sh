@@ -6,6 +6,12 @@ cd "$(dirname "$0")"
 export MONO_IOMAP=all
 dotnet build Backend.slnx -nologo -v q -clp:ErrorsOnly || exit 1
 
+# The SQL Server stand-in, on the port that the tests' connection string names.
+dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll 1433 &
+standin=$!
+trap 'kill $standin 2>/dev/null' EXIT
+for i in $(seq 50); do (echo > /dev/tcp/127.0.0.1/1433) 2>/dev/null && break; sleep 0.2; done
+
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 runner="$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 results=$(mktemp -d)

@@ -631,9 +631,9 @@ namespace Garbelio.LinqToSQL.Profiler {
         }
 
         private void Connection_InfoMessage(object sender, SqlInfoMessageEventArgs e) {
-            // One event can carry several messages separated by CRLF. Each is trimmed and parsed
-            // on its own, and empty entries are dropped.
-            string[] messages = e.Message.Split(new string[] { "\r\n" }, StringSplitOptions.RemoveEmptyEntries);
+            // Each message of the event is read from Errors, since e.Message joins them with the
+            // platform's newline. Each is trimmed and parsed on its own; empty entries are dropped.
+            string[] messages = e.Errors.Cast<SqlError>().SelectMany(error => error.Message.Split(new string[] { "\r\n" }, StringSplitOptions.RemoveEmptyEntries)).ToArray();
             foreach (string message in messages) {
                 ParseMessage(message.Trim());
             }
@@ -753,7 +753,7 @@ namespace Garbelio.LinqToSQL.Profiler {
             if (CurrentFrame.ReadyForSerialization) {
                 SerializeFrame(); //Serialize the last frame first.
             }
-            ProfilerSessionCustomData = data;
+            if (sessionLevel) ProfilerSessionCustomData = data;
             CurrentFrame.AddCustomData(data);
         }
 

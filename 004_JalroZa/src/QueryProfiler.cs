@@ -1,4 +1,5 @@
 using System;
+using System.Linq;
 using System.Text;
 using SD.LLBLGen.Pro.ORMSupportClasses;
 using System.Diagnostics;
@@ -948,9 +949,9 @@ namespace JalroZa
         {
             string[] delim = new string[] { "\r\n" };
 
-            // One info message can carry several lines joined by CRLF. Empty lines are dropped and
-            // each remaining line is trimmed before parsing.
-            string[] messages = e.Message.Split(delim, StringSplitOptions.RemoveEmptyEntries);
+            // Each message of the event is read from Errors, since e.Message joins them with the
+            // platform's newline. Empty lines are dropped and each remaining line is trimmed.
+            string[] messages = e.Errors.Cast<SqlError>().SelectMany(error => error.Message.Split(delim, StringSplitOptions.RemoveEmptyEntries)).ToArray();
 
             foreach (string m in messages)
             {
@@ -1133,13 +1134,12 @@ namespace JalroZa
        public void AddCustomProfilerData(string data, bool sessionLevel)
        {
          // A frame that is already ready is written first, so the data attaches to the next query
-         // rather than to a finished one. The data also becomes session data for frames created
-         // later.
+         // rather than to a finished one. Session-level data also goes to frames created later.
          if (CurrentFrame.ReadyForSerialization)
          {
            SerializeFrame();
          }
-         ProfilerSessionCustomData = data;
+         if (sessionLevel) ProfilerSessionCustomData = data;
          CurrentFrame.AddCustomData(data);
        }
 
