@@ -577,6 +577,7 @@ namespace JalroZa
                     _connection.Disposed -= _connectionDisposeHandler;
                     _connectionDisposeHandler = null;
                 }
+                _connection.InfoMessage -= _messageEventHandler;
             }
         }
 

@@ -32,7 +32,7 @@ class Plan
         {
             var m = Regex.Match(detail, @"^(SCAN|SEARCH) (\S+)(?: AS (\S+))?(?: USING (.*))?$");
             if (!m.Success) continue;
-            string name = m.Groups[2].Value;
+            string name = m.Groups[2].Value.Substring(m.Groups[2].Value.LastIndexOf('.') + 1);
             if (!translator.Tables.TryGetValue(m.Groups[3].Success ? m.Groups[3].Value : name, out var table) && !translator.Tables.TryGetValue(name, out table))
                 continue;
             var info = TableInfo.Get(session, table.Schema, table.Table);
