@@ -12,7 +12,7 @@ static class Database
     static string[] _schemas;
 
     /// <summary>Loads the data script into new files in a temporary folder.</summary>
-    public static string Create(string script)
+    public static void Create(string script)
     {
         string sql = File.ReadAllText(script);
         _folder = Path.Combine(Path.GetTempPath(), "sqlserver-standin-" + Environment.ProcessId);
@@ -23,7 +23,6 @@ static class Database
         using var cmd = db.CreateCommand();
         cmd.CommandText = sql;
         cmd.ExecuteNonQuery();
-        return _folder;
     }
 
     public static SqliteConnection Open()

@@ -15,14 +15,14 @@ static class Program
     static void Main(string[] args)
     {
         int port = args.Length > 0 ? int.Parse(args[0]) : 1433;
-        string folder = Database.Create(Path.Combine(AppContext.BaseDirectory, "AdventureWorks.sql"));
+        Database.Create(Path.Combine(AppContext.BaseDirectory, "AdventureWorks.sql"));
         var listener = new TcpListener(IPAddress.Loopback, port);
         listener.Start();
         Console.WriteLine($"SQL Server stand-in listening on 127.0.0.1:{port}");
         while (true)
         {
             TcpClient client = listener.AcceptTcpClient();
-            var session = new Session(Interlocked.Increment(ref _nextSpid), folder);
+            var session = new Session(Interlocked.Increment(ref _nextSpid));
             new Thread(() => Serve(client, session)) { IsBackground = true }.Start();
         }
     }

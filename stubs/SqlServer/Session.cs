@@ -22,7 +22,7 @@ class Session : IDisposable
     readonly Dictionary<string, (string Type, object Value)> _variables = new(StringComparer.OrdinalIgnoreCase);
     public string LastStatement = "";
 
-    public Session(int spid, string folder)
+    public Session(int spid)
     {
         Spid = spid;
         _db = Database.Open();
@@ -229,7 +229,8 @@ class Session : IDisposable
     {
         var translator = new Translator(this);
         string sql = translator.Translate(statement);
-        var plan = new Plan(this, text, statement, sql, translator, parameters);
+        // Only statistics and plans need SQLite's plan and the table sizes.
+        Plan plan = _statisticsIO || _statisticsXml || _showplanXml ? new Plan(this, text, statement, sql, translator, parameters) : null;
         if (_showplanXml)
         {
             WriteResult(output, new[] { "Microsoft SQL Server 2005 XML Showplan" }, new[] { SqlType.Parse("nvarchar(max)") }, new List<object[]> { new object[] { plan.ToXml(null) } });

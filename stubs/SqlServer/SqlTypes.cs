@@ -31,7 +31,6 @@ class SqlType
         t.Name = t.Name switch
         {
             "integer" => "int",
-            "real" when declared == "real" => "real",
             "numeric" => "decimal",
             "text" or "ntext" or "xml" or "sql_variant" or "sysname" or "" => "nvarchar",
             "varchar" => "nvarchar",
