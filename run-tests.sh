@@ -9,14 +9,20 @@ dotnet build Backend.slnx -nologo -v q -clp:ErrorsOnly || exit 1
 # The SQL Server stand-in, on the port that the tests' connection string names.
 dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll 1433 &
 standin=$!
-trap 'kill $standin 2>/dev/null' EXIT
-for i in $(seq 50); do (echo > /dev/tcp/127.0.0.1/1433) 2>/dev/null && break; sleep 0.2; done
+# The frame collector stand-in, storing what is posted to http://127.0.0.1:8123/ where the tests look.
+export COLLECTOR_FOLDER=$(mktemp -d)
+dotnet stubs/FrameCollector/bin/Debug/net10.0/FrameCollector.dll 8123 "$COLLECTOR_FOLDER" &
+collector=$!
+trap 'kill $standin $collector 2>/dev/null' EXIT
+for port in 1433 8123; do
+    for i in $(seq 50); do (echo > /dev/tcp/127.0.0.1/$port) 2>/dev/null && break; sleep 0.2; done
+done
 
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 runner="$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 results=$(mktemp -d)
 status=0
-for assembly in tests/*/bin/Debug/net48/*.Tests.dll; do
+for assembly in tests/*/bin/Debug/net48/*.Tests.dll tests/*/bin/Debug/net48/*.Tests.exe; do
     mono "$runner" "$assembly" -noshadow -xml "$results/$(basename "$assembly").xml" || status=1
 done
 

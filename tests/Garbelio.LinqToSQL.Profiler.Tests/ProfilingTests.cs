@@ -10,7 +10,7 @@ using QueryProfiler = Garbelio.LinqToSQL.Profiler.QueryProfiler;
 
 public class ProfilingTests
 {
-    private static void RunQueries(AdventureWorks db)
+    internal static void RunQueries(AdventureWorks db)
     {
         db.Employees.Where(e => e.Id == 10).SingleOrDefault();
         db.Contacts.Where(c => c.LastName.StartsWith("S")).ToList();
@@ -145,5 +145,29 @@ public class ProfilingTests
         db.Dispose();
         Assert.Equal(2, Frames.Files(folder).Length);
         Assert.Throws<ObjectDisposedException>(() => db.BeginProfiling(folder));
+
+        db = new AdventureWorks();
+        db.BeginProfiling(folder);
+        db.Employees.Count();
+        db.Connection.Dispose();
+        Assert.Equal(3, Frames.Files(folder).Length);
+        Assert.Null(db.GetActiveProfiler());
+    }
+
+    [Fact]
+    public void FramesArePostedAsynchronouslyToACollector()
+    {
+        string collected = Environment.GetEnvironmentVariable("COLLECTOR_FOLDER");
+        int before = Frames.Files(collected).Length;
+        using (var db = new AdventureWorks())
+        {
+            db.BeginProfiling("http://127.0.0.1:8123/", null, ExecutionPlanMode.None, true);
+            db.Employees.Where(e => e.Id == 10).SingleOrDefault();
+        }
+
+        for (int i = 0; i < 100 && Frames.Files(collected).Length == before; i++)
+            System.Threading.Thread.Sleep(100);
+        var frame = Frames.Read(Frames.Files(collected).Skip(before).Single());
+        Assert.Contains("FROM [HumanResources].[Employee] AS [t0]", frame.Text("SQLQuery"));
     }
 }
