@@ -685,7 +685,7 @@ Public Class AdventureWorksDataContext
      End If
    End Sub
    Private Sub L2SProfiler_LogError(sender As Object, e As EventArgs)
-     Dim le As Garbelio.LinqToSQL.Profiler.LogErrorEventArgs = CType(e, Garbelio.LinqToSQL.Profiler.LogErrorEventArgs)
+     Dim le As JalroZa.LogErrorEventArgs = CType(e, JalroZa.LogErrorEventArgs)
      Debug.Assert(False, "Profiler logging failed - " & le.ErrorMessage)
 
    End Sub

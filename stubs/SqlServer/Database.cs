@@ -54,7 +54,7 @@ static class Database
     }
 
     /// <summary>T-SQL's CONVERT and CAST, to the storage that the stand-in keeps for each type.</summary>
-    static object Convert(string type, object value, object style)
+    internal static object Convert(string type, object value, object style)
     {
         if (value == null) return null;
         var t = SqlType.Parse(type);

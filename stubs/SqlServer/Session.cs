@@ -164,21 +164,24 @@ class Session : IDisposable
                 foreach (var d in declare.Declarations)
                 {
                     string type = string.Concat(Enumerable.Range(d.DataType.FirstTokenIndex, d.DataType.LastTokenIndex - d.DataType.FirstTokenIndex + 1).Select(i => d.ScriptTokenStream[i].Text));
-                    _variables[d.VariableName.Value] = (type, d.Value == null ? null : Evaluate(d.Value, parameters));
+                    _variables[d.VariableName.Value] = (type, d.Value == null ? null : Typed(type, Evaluate(d.Value, parameters)));
                     parameters[d.VariableName.Value] = _variables[d.VariableName.Value].Value;
                 }
                 break;
             case SetVariableStatement set:
                 string name = set.Variable.Name;
-                object value = Evaluate(set.Expression, parameters);
+                object value = Typed(VariableType(name), Evaluate(set.Expression, parameters));
                 _variables[name] = (VariableType(name), value);
                 parameters[name] = value;
                 break;
             case ExecuteStatement exec when exec.ExecuteSpecification.ExecutableEntity is ExecutableProcedureReference proc
                                             && proc.ProcedureReference.ProcedureReference?.Name.BaseIdentifier.Value.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase) == true:
                 var inner = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
+                // Each value takes the type that the declarations give its parameter, as SQL Server converts it.
+                var declared = Regex.Matches((string)Evaluate(proc.Parameters[1].ParameterValue, parameters) ?? "", @"(@\w+)\s+(\w+(?:\s*\([^)]*\))?)")
+                    .ToDictionary(m => m.Groups[1].Value, m => m.Groups[2].Value, StringComparer.OrdinalIgnoreCase);
                 foreach (var p in proc.Parameters.Skip(2))
-                    inner[p.Variable.Name] = Evaluate(p.ParameterValue, parameters);
+                    inner[p.Variable.Name] = Typed(declared.GetValueOrDefault(p.Variable.Name), Evaluate(p.ParameterValue, parameters));
                 string innerSql = (string)Evaluate(proc.Parameters[0].ParameterValue, parameters);
                 if (!Run(innerSql, inner, output, 0xFF, false)) throw new NotSupportedException("sp_executesql failed.");
                 break;
@@ -205,6 +208,10 @@ class Session : IDisposable
         }
         output.Done(doneToken, more, 0, 0);
     }
+
+    /// <summary>A value given to a declared variable or parameter, converted to its type as SQL Server does.</summary>
+    static object Typed(string type, object value) =>
+        type == null || type.StartsWith("sql_variant", StringComparison.OrdinalIgnoreCase) ? value : Database.Convert(type, value, null);
 
     /// <summary>The value of an expression, worked out by SQLite with the batch's variables.</summary>
     object Evaluate(ScalarExpression e, Dictionary<string, object> parameters)
