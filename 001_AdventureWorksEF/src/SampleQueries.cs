@@ -123,6 +123,21 @@ namespace AdventureWorksEF
         }
 
         /// <summary>
+        /// Retrieves the contacts whose last name starts with given text, ordered by first name
+        /// </summary>
+        internal static void RunSample5()
+        {
+            using (AdventureWorksEntities e = new AdventureWorksEntities(true))
+            {
+                string lastNameStart = "S";
+                var contacts = (from c in e.Contacts
+                                where c.LastName.StartsWith(lastNameStart)
+                                orderby c.FirstName
+                                select c).ToList();
+            }
+        }
+
+        /// <summary>
         /// Creates a contact, changes its phone number and deletes it again
         /// </summary>
         internal static void RunSample6()
