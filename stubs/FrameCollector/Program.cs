@@ -17,7 +17,7 @@ while (true)
     HttpListenerContext context = listener.GetContext();
     if (context.Request.HttpMethod == "POST")
     {
-        string name = $"frame_{DateTime.UtcNow:HHmmss_fff}_{Interlocked.Increment(ref count)}.L2SProfiler";
+        string name = $"frame_{DateTime.UtcNow:HHmmss_fff}_{++count}.L2SProfiler";
         using (var file = File.Create(Path.Combine(folder, name)))
             context.Request.InputStream.CopyTo(file);
     }

@@ -170,8 +170,9 @@ class Session : IDisposable
                 break;
             case SetVariableStatement set:
                 string name = set.Variable.Name;
-                object value = Typed(VariableType(name), Evaluate(set.Expression, parameters));
-                _variables[name] = (VariableType(name), value);
+                string variableType = VariableType(name);
+                object value = Typed(variableType, Evaluate(set.Expression, parameters));
+                _variables[name] = (variableType, value);
                 parameters[name] = value;
                 break;
             case ExecuteStatement exec when exec.ExecuteSpecification.ExecutableEntity is ExecutableProcedureReference proc
