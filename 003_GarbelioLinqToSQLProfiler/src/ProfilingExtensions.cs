@@ -117,10 +117,9 @@ namespace Garbelio.LinqToSQL.Profiler
             if (settings.UseSettings)
             {
                 outputPath = settings.OutputPath;
-                // Lowercasing also lowercases the rest of the configured path; this only matters
-                // on case-sensitive file systems.
-                if (outputPath.ToLower().Contains("%personalfolder%"))
-                    outputPath = outputPath.ToLower().Replace("%personalfolder%", Environment.GetFolderPath(Environment.SpecialFolder.Personal));
+                int token = outputPath.IndexOf("%personalfolder%", StringComparison.OrdinalIgnoreCase);
+                if (token >= 0)
+                    outputPath = outputPath.Remove(token, "%personalfolder%".Length).Insert(token, Environment.GetFolderPath(Environment.SpecialFolder.Personal));
 
                 if (!string.IsNullOrEmpty(settings.FilterName))
                 {

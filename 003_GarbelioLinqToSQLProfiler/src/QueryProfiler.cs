@@ -334,7 +334,7 @@ namespace Garbelio.LinqToSQL.Profiler {
             // Only the first ten characters decide what the text is. A statement keyword starts a
             // new query, "-- @p" lines are parameters, and a "-- context" line carries the
             // provider, with Substring(3) dropping the "-- ".
-            string command = text.Substring(0, 10).Trim().ToLower();
+            string command = text.Substring(0, Math.Min(10, text.Length)).Trim().ToLower();
             if (command.StartsWith("select") || command.StartsWith("insert") || command.StartsWith("update") || command.StartsWith("delete") || command.StartsWith("exec") || command.StartsWith("execute") || command.StartsWith("declare")) {
                 // A frame usually becomes ready when its IO statistics arrive. This also marks a
                 // frame that holds SQL but got no IO message, so it is still written before the
@@ -753,8 +753,8 @@ namespace Garbelio.LinqToSQL.Profiler {
             if (CurrentFrame.ReadyForSerialization) {
                 SerializeFrame(); //Serialize the last frame first.
             }
-            if (sessionLevel) ProfilerSessionCustomData = data;
             CurrentFrame.AddCustomData(data);
+            if (sessionLevel) ProfilerSessionCustomData = data;
         }
 
         /// <summary>

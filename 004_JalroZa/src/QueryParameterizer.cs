@@ -82,8 +82,8 @@ namespace JalroZa
                     var paramName = match.Groups[1].Value;
                     var paramType = match.Groups[2].Value;
                     int paramSize = 0;
-                    // The pattern admits only digits here, so TryParse fails only on overflow,
-                    // which leaves 0.
+                    // The pattern admits digits with an optional minus (-1 is "(max)") here, so
+                    // TryParse fails only on overflow, which leaves 0.
                     Int32.TryParse(match.Groups[3].Value, out paramSize);
                     int paramPrecision = 0;
                     Int32.TryParse(match.Groups[4].Value, out paramPrecision);

@@ -1140,8 +1140,8 @@ namespace JalroZa
          {
            SerializeFrame();
          }
-         if (sessionLevel) ProfilerSessionCustomData = data;
          CurrentFrame.AddCustomData(data);
+         if (sessionLevel) ProfilerSessionCustomData = data;
        }
 
 

@@ -24,13 +24,15 @@ public class ProfilingTests
         {
             QueryProfiler profiler = db.BeginProfiling(folder);
             Assert.Same(profiler, db.BeginProfiling(folder));
+            Assert.Equal(1, db.ExecuteQuery<int>("SELECT 1").Single());
             RunQueries(db);
             db.EndProfiling();
         }
 
         var frames = Frames.ReadAll(folder);
-        Assert.Equal(2, frames.Length);
-        var first = frames[0];
+        Assert.Equal(3, frames.Length);
+        Assert.Equal("SELECT 1", frames[0].Text("SQLQuery"));
+        var first = frames[1];
         Assert.Contains("FROM [HumanResources].[Employee] AS [t0]", first.Text("SQLQuery"));
         Assert.StartsWith("-- @p0: Input Int", first.Text("XmlCDataSection"));
         Assert.StartsWith("Context: SqlProvider(Sql2008)", first.Text("Provider"));
@@ -41,7 +43,7 @@ public class ProfilingTests
         Assert.NotNull(first.Text("ExecutionTime"));
         Assert.True(int.Parse(first.Text("SessionID")) > 0);
         Assert.StartsWith("Microsoft SQL Server", first.Text("DBServerVersion"));
-        Assert.Contains("[Person].[Contact]", frames[1].Text("SQLQuery"));
+        Assert.Contains("[Person].[Contact]", frames[2].Text("SQLQuery"));
     }
 
     [Theory]
@@ -103,15 +105,18 @@ public class ProfilingTests
             profiler.AfterSerializing += q => after++;
             profiler.ProfilerSessionCustomData = "session";
             RunQueries(db);
-            profiler.AddCustomProfilerData("custom");
+            profiler.AddCustomProfilerData("custom", true);
+            profiler.AddCustomProfilerData("once");
+            db.Contacts.Count();
             db.Contacts.Count();
         }
 
-        Assert.Equal(2, after);
+        Assert.Equal(3, after);
         var frames = Frames.ReadAll(folder);
-        Assert.Equal(2, frames.Length);
+        Assert.Equal(3, frames.Length);
         Assert.Equal("session", frames[0].Text("CustomData"));
-        Assert.Equal("session\r\ncustom", frames[1].Text("CustomData"));
+        Assert.Equal("session\r\ncustom\r\nonce", frames[1].Text("CustomData"));
+        Assert.Equal("custom", frames[2].Text("CustomData"));
     }
 
     [Fact]

@@ -30,7 +30,7 @@ public class SettingsTests
     [InlineData("NoSuchFilter", "", 0)]
     public void SettingsInTheConfigFileReplaceTheArguments(string filterName, string filterParams, int frames)
     {
-        string name = "l2s-settings-" + Guid.NewGuid().ToString("N");
+        string name = "L2S-Settings-" + Guid.NewGuid().ToString("N");
         string folder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), name);
         // Mono's settings provider reads the entry assembly's config file, so the profiling runs as
         // this test assembly's Main in a domain of its own, beside a config file written for it.

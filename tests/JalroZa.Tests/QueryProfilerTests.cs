@@ -63,6 +63,7 @@ public class QueryProfilerTests
         Assert.True(int.Parse(frames[0].Text("SessionID")) > 0);
         Assert.Equal(Update, frames[1].Text("SQLQuery"));
         Assert.Equal("Employee", TableName(frames[1]));
+        Assert.Equal("1", frames[1].Text("TotalReads"));
     }
 
     [Fact]
