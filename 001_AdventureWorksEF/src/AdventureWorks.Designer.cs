@@ -6,9 +6,9 @@
 [assembly: global::System.Data.Objects.DataClasses.EdmSchemaAttribute()]
 [assembly: global::System.Data.Objects.DataClasses.EdmRelationshipAttribute("AdventureWorksModel", "FK_Employee_Contact_ContactID", "Contact", global::System.Data.Metadata.Edm.RelationshipMultiplicity.One, typeof(AdventureWorksEF.Contact), "Employee", global::System.Data.Metadata.Edm.RelationshipMultiplicity.Many, typeof(AdventureWorksEF.Employee))]
 [assembly: global::System.Data.Objects.DataClasses.EdmRelationshipAttribute("AdventureWorksModel", "FK_SalesOrderHeader_Address_ShipToAddressID", "Address", global::System.Data.Metadata.Edm.RelationshipMultiplicity.One, typeof(AdventureWorksEF.Address), "SalesOrderHeader", global::System.Data.Metadata.Edm.RelationshipMultiplicity.Many, typeof(AdventureWorksEF.SalesOrderHeader))]
-[assembly: global::System.Data.Objects.DataClasses.EdmRelationshipAttribute("AdventureWorksModel", "FK_SalesOrderDetail_SalesOrderHeader_SalesOrderID", "SalesOrderHeader", global::System.Data.Metadata.Edm.RelationshipMultiplicity.One, typeof(AdventureWorksEF.SalesOrderHeader), "SalesOrderDetail", global::System.Data.Metadata.Edm.RelationshipMultiplicity.Many, typeof(AdventureWorksEF.SalesOrderDetail))]
+[assembly: global::System.Data.Objects.DataClasses.EdmRelationshipAttribute("AdventureWorksModel", "FK_SalesOrderDetail_SalesOrderHeader_SalesOrderID", "SalesOrderHeader", global::System.Data.Metadata.Edm.RelationshipMultiplicity.One, typeof(AdventureWorksEF.SalesOrderHeader), "SalesOrderDetail", global::System.Data.Metadata.Edm.RelationshipMultiplicity.Many, typeof(AdventureWorksEF.SalesOrderDetail), true)]
 [assembly: global::System.Data.Objects.DataClasses.EdmRelationshipAttribute("AdventureWorksModel", "FK_SalesOrderHeader_SalesPerson_SalesPersonID", "SalesPerson", global::System.Data.Metadata.Edm.RelationshipMultiplicity.ZeroOrOne, typeof(AdventureWorksEF.SalesPerson), "SalesOrderHeader", global::System.Data.Metadata.Edm.RelationshipMultiplicity.Many, typeof(AdventureWorksEF.SalesOrderHeader))]
-[assembly: global::System.Data.Objects.DataClasses.EdmRelationshipAttribute("AdventureWorksModel", "FK_SalesPerson_Employee_SalesPersonID", "Employee", global::System.Data.Metadata.Edm.RelationshipMultiplicity.One, typeof(AdventureWorksEF.Employee), "SalesPerson", global::System.Data.Metadata.Edm.RelationshipMultiplicity.ZeroOrOne, typeof(AdventureWorksEF.SalesPerson))]
+[assembly: global::System.Data.Objects.DataClasses.EdmRelationshipAttribute("AdventureWorksModel", "FK_SalesPerson_Employee_SalesPersonID", "Employee", global::System.Data.Metadata.Edm.RelationshipMultiplicity.One, typeof(AdventureWorksEF.Employee), "SalesPerson", global::System.Data.Metadata.Edm.RelationshipMultiplicity.ZeroOrOne, typeof(AdventureWorksEF.SalesPerson), true)]
 
 namespace AdventureWorksEF
 {
@@ -23,6 +23,7 @@ namespace AdventureWorksEF
         /// </summary>
         public AdventureWorksEntities() : base("name=AdventureWorksEntities", "AdventureWorksEntities")
         {
+            this.ContextOptions.LazyLoadingEnabled = true;
         }
     
         /// <summary>
@@ -68,22 +69,6 @@ namespace AdventureWorksEF
         /// <summary>
         /// No Metadata Documentation available.
         /// </summary>
-        public global::System.Data.Objects.ObjectSet<Address> Addresses
-        {
-            get
-            {
-                if ((_Addresses == null))
-                {
-                    _Addresses = base.CreateObjectSet<Address>("Addresses");
-                }
-                return _Addresses;
-            }
-        }
-        private global::System.Data.Objects.ObjectSet<Address> _Addresses;
-    
-        /// <summary>
-        /// No Metadata Documentation available.
-        /// </summary>
         public global::System.Data.Objects.ObjectSet<SalesOrderHeader> SalesOrderHeaders
         {
             get
@@ -96,22 +81,6 @@ namespace AdventureWorksEF
             }
         }
         private global::System.Data.Objects.ObjectSet<SalesOrderHeader> _SalesOrderHeaders;
-    
-        /// <summary>
-        /// No Metadata Documentation available.
-        /// </summary>
-        public global::System.Data.Objects.ObjectSet<SalesOrderDetail> SalesOrderDetails
-        {
-            get
-            {
-                if ((_SalesOrderDetails == null))
-                {
-                    _SalesOrderDetails = base.CreateObjectSet<SalesOrderDetail>("SalesOrderDetails");
-                }
-                return _SalesOrderDetails;
-            }
-        }
-        private global::System.Data.Objects.ObjectSet<SalesOrderDetail> _SalesOrderDetails;
     
         /// <summary>
         /// No Metadata Documentation available.
