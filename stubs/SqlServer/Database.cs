@@ -38,7 +38,6 @@ static class Database
         db.CreateFunction("tsql_datepart", (string part, object date) => date == null ? null : (object)DatePart(part, SqlType.ToDate(date)), isDeterministic: true);
         db.CreateFunction("tsql_dateadd", (string part, long n, object date) => date == null ? null : DateText(DateAdd(part, n, SqlType.ToDate(date))), isDeterministic: true);
         db.CreateFunction("tsql_datediff", (string part, object a, object b) => a == null || b == null ? null : (object)DateDiff(part, SqlType.ToDate(a), SqlType.ToDate(b)), isDeterministic: true);
-        db.CreateFunction("tsql_getdate", (long utc) => DateText(utc == 1 ? DateTime.UtcNow : DateTime.Now));
         return db;
     }
 
@@ -63,12 +62,8 @@ static class Database
         {
             case "int": case "smallint": case "tinyint": case "bigint":
                 return value is string s ? long.Parse(s.Trim(), inv) : (long)System.Convert.ToDouble(value, inv);
-            case "bit":
-                return value is string b ? (b.Trim() == "1" || b.Trim().Equals("true", StringComparison.OrdinalIgnoreCase) ? 1L : 0L) : System.Convert.ToDouble(value, inv) != 0 ? 1L : 0L;
-            case "float": case "real": case "money": case "smallmoney":
+            case "float":
                 return System.Convert.ToDouble(value, inv);
-            case "decimal":
-                return Math.Round(System.Convert.ToDouble(value, inv), t.Scale);
             case "datetime":
                 if (value is string text && style != null && System.Convert.ToInt64(style, inv) == 101)
                     return DateText(DateTime.ParseExact(text.Replace(" ", ""), new[] { "M/d/yyyy", "MM/dd/yyyy" }, inv, DateTimeStyles.None));
@@ -84,31 +79,14 @@ static class Database
 
     static int DatePart(string part, DateTime d) => part switch
     {
-        "year" => d.Year,
-        "quarter" => (d.Month + 2) / 3,
         "month" => d.Month,
-        "dayofyear" => d.DayOfYear,
         "day" => d.Day,
-        "week" => CultureInfo.InvariantCulture.Calendar.GetWeekOfYear(d, CalendarWeekRule.FirstDay, DayOfWeek.Sunday),
-        "weekday" => (int)d.DayOfWeek + 1,
-        "hour" => d.Hour,
-        "minute" => d.Minute,
-        "second" => d.Second,
-        "millisecond" => d.Millisecond,
         _ => throw new NotSupportedException("DATEPART " + part),
     };
 
     static DateTime DateAdd(string part, long n, DateTime d) => part switch
     {
-        "year" => d.AddYears((int)n),
-        "quarter" => d.AddMonths((int)n * 3),
-        "month" => d.AddMonths((int)n),
-        "day" or "dayofyear" or "weekday" => d.AddDays(n),
-        "week" => d.AddDays(7 * n),
-        "hour" => d.AddHours(n),
-        "minute" => d.AddMinutes(n),
-        "second" => d.AddSeconds(n),
-        "millisecond" => d.AddMilliseconds(n),
+        "day" => d.AddDays(n),
         _ => throw new NotSupportedException("DATEADD " + part),
     };
 
@@ -118,14 +96,7 @@ static class Database
         long Units(long unitTicks) => b.Ticks / unitTicks - a.Ticks / unitTicks;
         return part switch
         {
-            "year" => b.Year - a.Year,
-            "quarter" => (b.Year - a.Year) * 4 + (b.Month + 2) / 3 - (a.Month + 2) / 3,
-            "month" => (b.Year - a.Year) * 12 + b.Month - a.Month,
-            "week" => Units(TimeSpan.TicksPerDay * 7),
-            "day" or "dayofyear" or "weekday" => Units(TimeSpan.TicksPerDay),
-            "hour" => Units(TimeSpan.TicksPerHour),
-            "minute" => Units(TimeSpan.TicksPerMinute),
-            "second" => Units(TimeSpan.TicksPerSecond),
+            "day" => Units(TimeSpan.TicksPerDay),
             "millisecond" => Units(TimeSpan.TicksPerMillisecond),
             _ => throw new NotSupportedException("DATEDIFF " + part),
         };

@@ -186,12 +186,6 @@ class Session : IDisposable
                 string innerSql = (string)Evaluate(proc.Parameters[0].ParameterValue, parameters);
                 if (!Run(innerSql, inner, output, 0xFF, false)) throw new NotSupportedException("sp_executesql failed.");
                 break;
-            case BeginTransactionStatement:
-                _tx ??= _db.BeginTransaction();
-                break;
-            case CommitTransactionStatement or RollbackTransactionStatement:
-                if (_tx != null) { if (statement is CommitTransactionStatement) _tx.Commit(); else _tx.Rollback(); _tx.Dispose(); _tx = null; }
-                break;
             default:
                 var option = Regex.Match(text.ToLowerInvariant(), @"^set\s+(statistics\s+io|statistics\s+time|statistics\s+xml|showplan_xml)\s+(on|off)");
                 if (option.Success)

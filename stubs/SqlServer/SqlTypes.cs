@@ -160,33 +160,11 @@ class SqlType
                 int len = r.ReadByte();
                 return len switch { 0 => null, 1 => (long)r.ReadByte(), 2 => (long)r.ReadInt16(), 4 => (long)r.ReadInt32(), _ => r.ReadInt64() };
             }
-            case 0x68: // BITN
-                typeName = "bit"; r.ReadByte();
-                return r.ReadByte() == 0 ? null : (long)r.ReadByte();
             case 0x6D: // FLTN
             {
                 typeName = "float"; r.ReadByte();
                 int len = r.ReadByte();
                 return len == 0 ? null : len == 4 ? (double)r.ReadSingle() : r.ReadDouble();
-            }
-            case 0x6E: // MONEYN
-            {
-                typeName = "money"; r.ReadByte();
-                int len = r.ReadByte();
-                if (len == 0) return null;
-                long cents = len == 4 ? r.ReadInt32() : ((long)r.ReadInt32() << 32) | r.ReadUInt32();
-                return (double)(cents / 10000m);
-            }
-            case 0x6A: case 0x6C: // DECIMALN, NUMERICN
-            {
-                r.ReadByte(); byte precision = r.ReadByte(), scale = r.ReadByte();
-                typeName = $"decimal({precision},{scale})";
-                int len = r.ReadByte();
-                if (len == 0) return null;
-                bool positive = r.ReadByte() == 1;
-                var value = new BigInteger(r.ReadBytes(len - 1).Concat(new byte[] { 0 }).ToArray());
-                double d = (double)value / Math.Pow(10, scale);
-                return positive ? d : -d;
             }
             case 0x6F: // DATETIMN
             {
@@ -198,52 +176,14 @@ class SqlType
                     : new DateTime(1900, 1, 1).AddDays(r.ReadInt32()).AddMilliseconds(Math.Round(r.ReadUInt32() / 0.3));
                 return dt.ToString(DateFormat, CultureInfo.InvariantCulture);
             }
-            case 0x28: case 0x29: case 0x2A: case 0x2B: // DATE, TIME, DATETIME2, DATETIMEOFFSET
-            {
-                typeName = "datetime";
-                byte scale = type == 0x28 ? (byte)0 : r.ReadByte();
-                int len = r.ReadByte();
-                if (len == 0) return null;
-                byte[] b = r.ReadBytes(len);
-                int timeLen = type == 0x28 ? 0 : scale <= 2 ? 3 : scale <= 4 ? 4 : 5;
-                long time = 0;
-                for (int i = timeLen - 1; i >= 0; i--) time = (time << 8) | b[i];
-                var dt = new DateTime(0);
-                if (type != 0x29) dt = new DateTime(1, 1, 1).AddDays(b[timeLen] | (b[timeLen + 1] << 8) | (b[timeLen + 2] << 16));
-                dt = dt.AddTicks(time * (long)Math.Pow(10, 7 - scale));
-                return dt.ToString(DateFormat, CultureInfo.InvariantCulture);
-            }
-            case 0x24: // GUIDN
-                typeName = "uniqueidentifier"; r.ReadByte();
-                return r.ReadByte() == 0 ? null : new Guid(r.ReadBytes(16)).ToString().ToUpperInvariant();
-            case 0xE7: case 0xEF: case 0xA7: case 0xAF: case 0xA5: case 0xAD: // (N)VARCHAR, (N)CHAR, VARBINARY, BINARY
+            case 0xE7: // NVARCHAR
             {
                 ushort max = r.ReadUInt16();
-                bool binary = type is 0xA5 or 0xAD, unicode = type is 0xE7 or 0xEF;
-                if (!binary) r.ReadBytes(5);
-                typeName = binary ? "varbinary" : unicode ? "nvarchar" : "varchar";
+                r.ReadBytes(5);
+                typeName = "nvarchar";
                 byte[] data;
                 if (max == 0xFFFF) data = ReadPlp(r);
                 else { ushort len = r.ReadUInt16(); data = len == 0xFFFF ? null : r.ReadBytes(len); }
-                if (data == null) return null;
-                return binary ? data : unicode ? Encoding.Unicode.GetString(data) : Encoding.Latin1.GetString(data);
-            }
-            case 0x63: case 0x23: case 0x22: // NTEXT, TEXT, IMAGE
-            {
-                r.ReadInt32();
-                if (type != 0x22) r.ReadBytes(5);
-                typeName = type == 0x63 ? "ntext" : type == 0x23 ? "text" : "image";
-                int ptrLen = r.ReadByte();
-                if (ptrLen == 0) return null;
-                r.ReadBytes(ptrLen + 8);
-                byte[] data = r.ReadBytes(r.ReadInt32());
-                return type == 0x63 ? Encoding.Unicode.GetString(data) : type == 0x23 ? Encoding.Latin1.GetString(data) : data;
-            }
-            case 0xF1: // XML
-            {
-                typeName = "xml";
-                if (r.ReadByte() != 0) { r.ReadBytes(r.ReadByte() * 2); r.ReadBytes(r.ReadByte() * 2); r.ReadBytes(r.ReadUInt16() * 2); }
-                byte[] data = ReadPlp(r);
                 return data == null ? null : Encoding.Unicode.GetString(data);
             }
             default:

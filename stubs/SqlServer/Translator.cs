@@ -7,13 +7,7 @@ namespace SqlServerStandIn;
 
 class Translator : TSqlFragmentVisitor
 {
-    static readonly string[] RenamedFunctions = { "DATEPART", "DATEADD", "DATEDIFF", "SERVERPROPERTY", "GETDATE", "GETUTCDATE", "SYSDATETIME", "SCOPE_IDENTITY", "LEN", "DATALENGTH", "CHARINDEX", "SUBSTRING", "ISNULL", "COUNT_BIG" };
-    static readonly Dictionary<string, string> DateParts = new(StringComparer.OrdinalIgnoreCase)
-    {
-        ["yy"] = "year", ["yyyy"] = "year", ["qq"] = "quarter", ["q"] = "quarter", ["mm"] = "month", ["m"] = "month",
-        ["dy"] = "dayofyear", ["y"] = "dayofyear", ["dd"] = "day", ["d"] = "day", ["wk"] = "week", ["ww"] = "week",
-        ["dw"] = "weekday", ["hh"] = "hour", ["mi"] = "minute", ["n"] = "minute", ["ss"] = "second", ["s"] = "second", ["ms"] = "millisecond",
-    };
+    static readonly string[] RenamedFunctions = { "DATEPART", "DATEADD", "DATEDIFF", "SERVERPROPERTY" };
 
     readonly List<TSqlFragment> _specials = new();
     readonly Session _session;
@@ -34,7 +28,6 @@ class Translator : TSqlFragmentVisitor
         return Emit(fragment.FirstTokenIndex, fragment.LastTokenIndex, null).Trim();
     }
 
-    public override void Visit(QuerySpecification node) { if (node.TopRowFilter != null) _specials.Add(node); }
     public override void Visit(BinaryExpression node) { if (node.BinaryExpressionType == BinaryExpressionType.Add) _specials.Add(node); }
     public override void Visit(FunctionCall node) { if (RenamedFunctions.Contains(node.FunctionName.Value.ToUpperInvariant())) _specials.Add(node); }
     public override void Visit(ConvertCall node) { _specials.Add(node); }
@@ -88,9 +81,6 @@ class Translator : TSqlFragmentVisitor
     {
         switch (f)
         {
-            case QuerySpecification q:
-                return Emit(q.FirstTokenIndex, q.TopRowFilter.FirstTokenIndex - 1, q) + " " + Emit(q.TopRowFilter.LastTokenIndex + 1, q.LastTokenIndex, q)
-                       + " LIMIT " + Emit(q.TopRowFilter.Expression);
             case BinaryExpression b:
                 return "tsql_add(" + Emit(b.FirstExpression) + ", " + Emit(b.SecondExpression) + ")";
             case ConvertCall c:
@@ -102,8 +92,6 @@ class Translator : TSqlFragmentVisitor
                 {
                     "@@SPID" => _session.Spid.ToString(),
                     "@@VERSION" => "'" + Session.Version + "'",
-                    "@@IDENTITY" => "last_insert_rowid()",
-                    "@@ROWCOUNT" => "changes()",
                     _ => "0",
                 };
             case FunctionCall fc:
@@ -112,20 +100,11 @@ class Translator : TSqlFragmentVisitor
                 if (name is "DATEPART" or "DATEADD" or "DATEDIFF")
                 {
                     string part = fc.Parameters[0] is ColumnReferenceExpression cr ? cr.MultiPartIdentifier.Identifiers.Last().Value : args[0].Trim('\'', ' ');
-                    args[0] = "'" + (DateParts.TryGetValue(part, out string full) ? full : part.ToLowerInvariant()) + "'";
+                    args[0] = "'" + part.ToLowerInvariant() + "'";
                 }
                 return name switch
                 {
                     "SERVERPROPERTY" => args[0].Trim().Equals("'ProductVersion'", StringComparison.OrdinalIgnoreCase) ? "'" + Session.ProductVersion + "'" : "NULL",
-                    "GETDATE" or "SYSDATETIME" => "tsql_getdate(0)",
-                    "GETUTCDATE" => "tsql_getdate(1)",
-                    "SCOPE_IDENTITY" => "last_insert_rowid()",
-                    "LEN" => "length(rtrim(" + args[0] + "))",
-                    "DATALENGTH" => "length(CAST(" + args[0] + " AS BLOB))",
-                    "CHARINDEX" => "instr(" + args[1] + ", " + args[0] + ")",
-                    "SUBSTRING" => "substr(" + string.Join(", ", args) + ")",
-                    "ISNULL" => "ifnull(" + string.Join(", ", args) + ")",
-                    "COUNT_BIG" => Emit(fc.FirstTokenIndex, fc.LastTokenIndex, fc).Trim().Substring(9).Insert(0, "count"),
                     _ => "tsql_" + name.ToLowerInvariant() + "(" + string.Join(", ", args) + ")",
                 };
         }
@@ -168,14 +147,12 @@ class Translator : TSqlFragmentVisitor
             case FunctionCall fc:
                 switch (fc.FunctionName.Value.ToUpperInvariant())
                 {
-                    case "COUNT": case "DATEPART": case "DATEDIFF": case "LEN": case "DATALENGTH": case "CHARINDEX": case "ROW_NUMBER": return "int";
-                    case "COUNT_BIG": return "bigint";
-                    case "SCOPE_IDENTITY": return "decimal(38,0)";
-                    case "DATEADD": case "GETDATE": case "GETUTCDATE": case "SYSDATETIME": return "datetime";
+                    case "COUNT": case "DATEPART": case "DATEDIFF": case "ROW_NUMBER": return "int";
+                    case "DATEADD": return "datetime";
                     case "SERVERPROPERTY": return "nvarchar(128)";
-                    case "SUM": case "MIN": case "MAX": case "AVG": case "ABS": case "ROUND": case "ISNULL": case "COALESCE":
+                    case "SUM": case "MIN": case "MAX": case "AVG": case "ABS": case "ROUND": case "COALESCE":
                         return fc.Parameters.Count > 0 ? InferType(fc.Parameters[0]) : null;
-                    case "SUBSTRING": case "UPPER": case "LOWER": case "LTRIM": case "RTRIM": return "nvarchar(4000)";
+                    case "UPPER": case "LOWER": case "LTRIM": case "RTRIM": return "nvarchar(4000)";
                 }
                 return null;
         }

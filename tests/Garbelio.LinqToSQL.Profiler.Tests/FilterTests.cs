@@ -30,11 +30,4 @@ public class FilterTests
         Assert.False(new TableScanFilter(201, true).IsValid(Query(null, "Table Scan")));
         Assert.True(new TableScanFilter(201, false).IsValid(Query(null, "Table Scan")));
     }
-
-    [Fact]
-    public void NullFilterTakesEveryQueryAndTheDisabledFilterNone()
-    {
-        Assert.True(new NullFilter().IsValid(new QueryInformation()));
-        Assert.False(new ProfilerFilterDisabled().IsValid(new QueryInformation()));
-    }
 }

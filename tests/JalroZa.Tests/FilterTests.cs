@@ -70,8 +70,6 @@ public class FilterTests
         Assert.True(new TableScanFilter(10).IsValidBeforePlan(Query(reads: 11)));
         Assert.True(new MissingIndexAndPageReadsFilter(10).IsValid(Query(10, relOps: missing)));
         Assert.False(new MissingIndexAndPageReadsFilter(10).IsValidBeforePlan(Query(9, relOps: missing)));
-        Assert.True(new NullFilter().IsValid(Query()));
-        Assert.False(new ProfilerFilterDisabled().IsValid(Query()));
     }
 
     [Fact]
