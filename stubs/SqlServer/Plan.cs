@@ -24,7 +24,7 @@ class Plan
         var details = new List<string>();
         using (var cmd = session.PlanCommand("EXPLAIN QUERY PLAN " + sql))
         {
-            foreach (string name in translator.Variables) cmd.Parameters.AddWithValue(name, parameters.TryGetValue(name, out var v) ? v ?? DBNull.Value : DBNull.Value);
+            session.Bind(cmd, translator, parameters);
             using var reader = cmd.ExecuteReader();
             while (reader.Read()) details.Add(reader.GetString(3));
         }

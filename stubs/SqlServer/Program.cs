@@ -45,8 +45,8 @@ static class Program
                         case 0x12: Prelogin(output); break;
                         case 0x10: packetSize = Login(data, output); break;
                         case 0x01: session.RunBatch(Encoding.Unicode.GetString(data, HeadersLength(data), data.Length - HeadersLength(data)), output); break;
-                        case 0x03: session.RunRpc(new BinaryReader(new MemoryStream(data, HeadersLength(data), data.Length - HeadersLength(data)), Encoding.Unicode), output); break;
-                        case 0x0E: session.RunTransactionRequest(new BinaryReader(new MemoryStream(data, HeadersLength(data), data.Length - HeadersLength(data)), Encoding.Unicode), output); break;
+                        case 0x03: session.RunRpc(Body(data), output); break;
+                        case 0x0E: session.RunTransactionRequest(Body(data), output); break;
                         case 0x06: output.Done(0xFD, TokenWriter.DoneAttention, 0, 0); break;
                         default: continue;
                     }
@@ -62,6 +62,9 @@ static class Program
 
     /// <summary>The ALL_HEADERS block that starts batches, RPCs and transaction requests.</summary>
     static int HeadersLength(byte[] data) => data.Length >= 4 ? BitConverter.ToInt32(data, 0) : 0;
+
+    /// <summary>A reader over what follows the ALL_HEADERS block.</summary>
+    static BinaryReader Body(byte[] data) => new BinaryReader(new MemoryStream(data, HeadersLength(data), data.Length - HeadersLength(data)), Encoding.Unicode);
 
     /// <summary>PRELOGIN answer: version 10.50.1600, encryption not supported, no MARS.</summary>
     static void Prelogin(TokenWriter output)
@@ -88,9 +91,7 @@ static class Program
         ack.W.Write(new byte[] { 0x74, 0x00, 0x00, 0x04 });
         ack.BVarChar("Microsoft SQL Server");
         ack.W.Write(new byte[] { 10, 50, 0x06, 0x40 });
-        output.W.Write((byte)0xAD);
-        output.W.Write((ushort)ack.Buffer.Length);
-        output.W.Write(ack.ToArray());
+        output.Token(0xAD, ack);
         output.Done(0xFD, 0, 0, 0);
         return packetSize;
     }

@@ -218,7 +218,7 @@ class Session : IDisposable
         return v is DBNull ? null : v;
     }
 
-    void Bind(SqliteCommand cmd, Translator translator, Dictionary<string, object> parameters)
+    public void Bind(SqliteCommand cmd, Translator translator, Dictionary<string, object> parameters)
     {
         foreach (string name in translator.Variables)
         {
@@ -235,8 +235,7 @@ class Session : IDisposable
         Plan plan = _statisticsIO || _statisticsXml || _showplanXml ? new Plan(this, text, statement, sql, translator, parameters) : null;
         if (_showplanXml)
         {
-            WriteResult(output, new[] { "Microsoft SQL Server 2005 XML Showplan" }, new[] { SqlType.Parse("nvarchar(max)") }, new List<object[]> { new object[] { plan.ToXml(null) } });
-            output.Done(doneToken, (ushort)(more | TokenWriter.DoneCount), 0xC1, 1);
+            WritePlan(output, plan.ToXml(null), doneToken, more);
             return;
         }
         var watch = Stopwatch.StartNew();
@@ -267,11 +266,14 @@ class Session : IDisposable
         if (_statisticsTime)
             output.Message(false, 3613, 1, 0, $" SQL Server Execution Times:\n   CPU time = 0 ms,  elapsed time = {watch.ElapsedMilliseconds} ms.");
         output.Done(doneToken, (ushort)((_statisticsXml ? TokenWriter.DoneMore : more) | TokenWriter.DoneCount), command, names.Length > 0 ? rows.Count : Math.Max(affected, 0));
-        if (_statisticsXml)
-        {
-            WriteResult(output, new[] { "Microsoft SQL Server 2005 XML Showplan" }, new[] { SqlType.Parse("nvarchar(max)") }, new List<object[]> { new object[] { plan.ToXml(names.Length > 0 ? rows.Count : affected) } });
-            output.Done(doneToken, (ushort)(more | TokenWriter.DoneCount), 0xC1, 1);
-        }
+        if (_statisticsXml) WritePlan(output, plan.ToXml(names.Length > 0 ? rows.Count : affected), doneToken, more);
+    }
+
+    /// <summary>A showplan document as its one-row, one-column result.</summary>
+    static void WritePlan(TokenWriter output, string xml, byte doneToken, ushort more)
+    {
+        WriteResult(output, new[] { "Microsoft SQL Server 2005 XML Showplan" }, new[] { SqlType.Parse("nvarchar(max)") }, new List<object[]> { new object[] { xml } });
+        output.Done(doneToken, (ushort)(more | TokenWriter.DoneCount), 0xC1, 1);
     }
 
     /// <summary>Each result column's SQL Server type: from the expression that computes it, else from

@@ -83,7 +83,7 @@ class TokenWriter
         body.W.Write(type);
         body.BVarChar(newValue);
         body.BVarChar(oldValue);
-        EnvChange(body);
+        Token(0xE3, body);
     }
 
     public void EnvChange(byte type, byte[] newValue, byte[] oldValue)
@@ -92,12 +92,13 @@ class TokenWriter
         body.W.Write(type);
         body.W.Write((byte)newValue.Length); body.W.Write(newValue);
         body.W.Write((byte)oldValue.Length); body.W.Write(oldValue);
-        EnvChange(body);
+        Token(0xE3, body);
     }
 
-    void EnvChange(TokenWriter body)
+    /// <summary>A token whose body starts with its length.</summary>
+    public void Token(byte token, TokenWriter body)
     {
-        W.Write((byte)0xE3);
+        W.Write(token);
         W.Write((ushort)body.Buffer.Length);
         W.Write(body.Buffer.ToArray());
     }
@@ -113,9 +114,7 @@ class TokenWriter
         body.BVarChar("SQLSTANDIN");
         body.BVarChar("");
         body.W.Write(1);
-        W.Write((byte)(error ? 0xAA : 0xAB));
-        W.Write((ushort)body.Buffer.Length);
-        W.Write(body.Buffer.ToArray());
+        Token((byte)(error ? 0xAA : 0xAB), body);
     }
 
     public const ushort DoneMore = 0x1, DoneError = 0x2, DoneCount = 0x10, DoneAttention = 0x20;
