@@ -69,7 +69,7 @@ static class Program
     /// <summary>PRELOGIN answer: version 10.50.1600, encryption not supported, no MARS.</summary>
     static void Prelogin(TokenWriter output)
     {
-        byte[] options = { 0x00, 0, 16, 0, 6, 0x01, 0, 22, 0, 1, 0x02, 0, 23, 0, 1, 0x04, 0, 24, 0, 1, 0xFF };
+        byte[] options = { 0x00, 0, 21, 0, 6, 0x01, 0, 27, 0, 1, 0x02, 0, 28, 0, 1, 0x04, 0, 29, 0, 1, 0xFF };
         output.W.Write(options);
         output.W.Write(new byte[] { 10, 50, 0x06, 0x40, 0, 0 });
         output.W.Write(new byte[] { 2, 0, 0 });

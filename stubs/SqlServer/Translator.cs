@@ -92,7 +92,7 @@ class Translator : TSqlFragmentVisitor
                 {
                     "@@SPID" => _session.Spid.ToString(),
                     "@@VERSION" => "'" + Session.Version + "'",
-                    _ => "0",
+                    _ => throw new NotSupportedException(g.Name),
                 };
             case FunctionCall fc:
                 var args = fc.Parameters.Select(Emit).ToList();
