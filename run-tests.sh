@@ -23,7 +23,8 @@ runner="$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 results=$(mktemp -d)
 status=0
 for assembly in tests/*/bin/Debug/net48/*.Tests.dll tests/*/bin/Debug/net48/*.Tests.exe; do
-    mono "$runner" "$assembly" -noshadow -xml "$results/$(basename "$assembly").xml" || status=1
+    # No separate app domain: unloading one under Mono now and then hangs the runner after the last test.
+    mono "$runner" "$assembly" -noshadow -noappdomain -xml "$results/$(basename "$assembly").xml" || status=1
 done
 
 count() { cat "$results"/*.xml | grep -o '<assembly [^>]*>' | grep -o " $1=\"[0-9]*\"" | grep -o '[0-9]*' | paste -sd+ | bc; }
