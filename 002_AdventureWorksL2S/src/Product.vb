@@ -475,6 +475,9 @@ Public Class Product
 		End Get
 		Set
 			If (Me._SubcategoryID.Equals(value) = false) Then
+				If Me._ProductSubcategory.HasLoadedOrAssignedValue Then
+					Throw New ForeignKeyReferenceAlreadyHasValueException
+				End If
 				Me.SendPropertyChanging
 				Me._SubcategoryID = value
 				Me.SendPropertyChanged("SubcategoryID")
@@ -491,6 +494,9 @@ Public Class Product
 		End Get
 		Set
 			If (Me._ModelID.Equals(value) = false) Then
+				If Me._ProductModel.HasLoadedOrAssignedValue Then
+					Throw New ForeignKeyReferenceAlreadyHasValueException
+				End If
 				Me.SendPropertyChanging
 				Me._ModelID = value
 				Me.SendPropertyChanged("ModelID")

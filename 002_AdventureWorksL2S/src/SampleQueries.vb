@@ -44,11 +44,13 @@ Partial Class SampleQueries
 
     Private Shared Sub RunSample3()
         Using employees As New AdventureWorksDataContext(True)
-            ' Keeps employees whose birthday, placed in the current year, lies 0 to 14 fractional
-            ' days after now.
+            ' Keeps employees whose birthday, placed in the current year or else the next one, lies
+            ' 0 to 14 fractional days after now. AddYears places a February 29 birthday on
+            ' February 28 in other years.
             Dim queryResults = (From emp In employees.Employees _
-                Let BirthdayDiff As Double = (New DateTime(DateTime.Now.Year, emp.BirthDate.Month, emp.BirthDate.Day) - DateTime.Now).TotalDays _
-                Where BirthdayDiff >= 0 AndAlso BirthdayDiff <= 14 _
+                Let BirthdayDiff As Double = (emp.BirthDate.AddYears(DateTime.Now.Year - emp.BirthDate.Year) - DateTime.Now).TotalDays _
+                Let NextBirthdayDiff As Double = (emp.BirthDate.AddYears(DateTime.Now.Year + 1 - emp.BirthDate.Year) - DateTime.Now).TotalDays _
+                Where (BirthdayDiff >= 0 AndAlso BirthdayDiff <= 14) OrElse NextBirthdayDiff <= 14 _
                 Select emp).ToList()
 
         End Using

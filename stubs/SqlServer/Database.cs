@@ -79,6 +79,7 @@ static class Database
 
     static int DatePart(string part, DateTime d) => part switch
     {
+        "year" => d.Year,
         "month" => d.Month,
         "day" => d.Day,
         _ => throw new NotSupportedException("DATEPART " + part),
@@ -86,6 +87,7 @@ static class Database
 
     static DateTime DateAdd(string part, long n, DateTime d) => part switch
     {
+        "year" => d.AddYears((int)n),
         "day" => d.AddDays(n),
         _ => throw new NotSupportedException("DATEADD " + part),
     };

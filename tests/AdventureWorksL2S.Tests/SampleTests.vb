@@ -54,4 +54,11 @@ Public Class SampleTests
         Assert.Null(profiled.GetActiveProfiler())
     End Sub
 
+    <Fact>
+    Public Sub AKeyCannotChangeOnItsOwnOnceItsReferenceIsAssigned()
+        Dim product As New Product() With {.ProductModel = New ProductModel(), .ProductSubcategory = New ProductSubcategory()}
+        Assert.Throws(Of Data.Linq.ForeignKeyReferenceAlreadyHasValueException)(Sub() product.ModelID = 5)
+        Assert.Throws(Of Data.Linq.ForeignKeyReferenceAlreadyHasValueException)(Sub() product.SubcategoryID = 5)
+    End Sub
+
 End Class
