@@ -30,9 +30,10 @@ namespace JalroZa
             {
                 try
                 {
-                    // The path is stored on the instance because a queued work item receives only
-                    // this object.
+                    // The path and the compression setting are stored on the instance because a
+                    // queued work item receives only this object.
                     queryInfo.OutputPath = outputPath;
+                    queryInfo.CompressionEnabled = compressionEnabled;
 
                     // When fewer than 10% of pool threads are free, the query is written on the
                     // calling thread instead of waiting for a pool thread.
@@ -75,11 +76,11 @@ namespace JalroZa
 
         private static void InternalSerialize(QueryInformation queryInfo, bool compressionEnabled)
         {
+            Stream outputFileStream = null;
+            Stream stream = null;
             try
             {
                 HttpWebRequest webReq = null;
-                Stream outputFileStream = null;
-                Stream stream = null;
                 bool webOutput = false;
 
                 string outputPath = queryInfo.OutputPath;
@@ -166,6 +167,7 @@ namespace JalroZa
                     // MaxLogFailures in the catch below.
                     if (response.StatusCode != HttpStatusCode.OK)
                     {
+                        response.Close();
                         throw new LoggingFailedException();
                     }
                     try
@@ -181,6 +183,18 @@ namespace JalroZa
                 // Write failures are recorded on the query rather than thrown, so logging never
                 // surfaces exceptions to the host.
                 _logFailures++;
+            }
+            finally
+            {
+                // A write that failed part way still releases the file or request stream.
+                try
+                {
+                    if (stream != null)
+                        stream.Close();
+                    if (outputFileStream != null)
+                        outputFileStream.Close();
+                }
+                catch { }
             }
         }
 

@@ -127,6 +127,7 @@ namespace JalroZa
                 {
                     // These get no set line and so keep the NULL a new variable starts with.
                     paramDef.AppendLine("declare " + p + " sql_variant;");
+                    definedParams.Add(p);
                 }
             }
 
@@ -197,6 +198,7 @@ namespace JalroZa
                     // Unknown parameters are passed as null, so every declared name also receives
                     // a value.
                     paramSet.Append(p + " = null, ");
+                    definedParams.Add(p);
                     outputParameters = true;
                 }
             }
@@ -246,8 +248,8 @@ namespace JalroZa
                     // Returns the type as it was traced, not the lower-cased form used for
                     // matching.
                     return paramType + (paramSize > 0 ? "(" + paramSize + ")" : (paramSize == -1 ? "(max)" : ""));
-                case "sql_variant":
-                    return "Variant";
+                case "variant":
+                    return "sql_variant";
                 case "timestamp":
                     return "rowversion";
                 case "sysname":
@@ -283,6 +285,10 @@ namespace JalroZa
                 case "varchar":
                 case "char":
                 case "datetime":
+                case "datetime2":
+                case "date":
+                case "time":
+                case "datetimeoffset":
                 case "uniqueidentifier":
                 case "smalldatetime":
                 case "binary":

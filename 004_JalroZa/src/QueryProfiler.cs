@@ -363,7 +363,8 @@ namespace JalroZa
                 if (_connectionOpened)
                 {
                     if (_connection.State == ConnectionState.Open)
-                        _transaction = null;
+                        _connection.Close();
+                    _connectionOpened = false;
                 }
             }
             catch (ObjectDisposedException)
@@ -523,7 +524,7 @@ namespace JalroZa
                     using (
                         SqlCommand cmd =
                             new SqlCommand(
-                                "set statistics io on;\r\nset statistics time on;\r\nselect @@spid, @@version, serverproperty('ProductVersion');\r\nset statistics xml on;",
+                                "set statistics io on;\r\nset statistics time on;\r\nselect @@spid, @@version, serverproperty('ProductVersion');",
                                 _connection, _transaction))
                     {
                         using (SqlDataReader rs = cmd.ExecuteReader())

@@ -23,7 +23,7 @@ public class FilterTests
         Assert.True(new TableScanFilter().IsValid(Query(null, "Table Scan")));
         Assert.True(new TableScanFilter().IsValid(Query(null, "Remote Scan")));
         Assert.False(new TableScanFilter().IsValid(Query(null, "Clustered Index Seek")));
-        Assert.False(new TableScanFilter(5).IsValidBeforePlan(Query(5, null)));
+        Assert.False(new TableScanFilter(5).IsValidBeforePlan(Query(4, null)));
         Assert.False(new TableScanFilter(5).IsValidBeforePlan(Query(null, null)));
         Assert.True(new TableScanFilter(5).IsValid(Query(6, "Clustered Index Scan")));
         Assert.True(new TableScanFilter(200, true).IsValid(Query(null, "Table Scan")));

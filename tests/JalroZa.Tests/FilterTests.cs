@@ -66,7 +66,7 @@ public class FilterTests
         Assert.True(new TableScanFilter(500, true).IsValid(Query(relOps: scan)));
         Assert.False(new TableScanFilter(501, true).IsValid(Query(relOps: scan)));
         Assert.True(new TableScanFilter(501, false).IsValid(Query(relOps: scan)));
-        Assert.False(new TableScanFilter(10).IsValidBeforePlan(Query(reads: 10)));
+        Assert.False(new TableScanFilter(10).IsValidBeforePlan(Query(reads: 9)));
         Assert.True(new TableScanFilter(10).IsValidBeforePlan(Query(reads: 11)));
         Assert.True(new MissingIndexAndPageReadsFilter(10).IsValid(Query(10, relOps: missing)));
         Assert.False(new MissingIndexAndPageReadsFilter(10).IsValidBeforePlan(Query(9, relOps: missing)));

@@ -1,5 +1,6 @@
 using System;
 using System.IO;
+using System.Linq;
 using System.Reflection;
 using JalroZa;
 using Xunit;
@@ -24,6 +25,19 @@ public class QueryInfoSerializerTests
         Assert.Equal("SELECT 1", frame.Text("SQLQuery"));
         Assert.Null(frame.Text("ExecutionPlan"));
         Assert.Contains("Table Scan", File.ReadAllText(file + ".sqlplan"));
+
+        // Written on a pool thread, still compressed as the caller asked.
+        string asyncFolder = Frames.NewFolder();
+        var later = new QueryInformation();
+        later.SQLQuery.Value = "SELECT 2";
+        QueryInfoSerializer.Serialize(later, asyncFolder, true, true);
+        string text = null;
+        for (int i = 0; i < 100 && text == null; i++)
+        {
+            System.Threading.Thread.Sleep(100);
+            try { text = Frames.Read(Frames.Files(asyncFolder).Single()).Text("SQLQuery"); } catch { }
+        }
+        Assert.Equal("SELECT 2", text);
     }
 
     [Fact]

@@ -1,4 +1,5 @@
 using System;
+using System.Data;
 using System.Data.Odbc;
 using System.Data.SqlClient;
 using System.IO;
@@ -32,7 +33,10 @@ public class QueryProfilerTests
                 if (statisticsOffBeforeRun)
                     new SqlCommand("set statistics io off; set statistics time off;", connection).ExecuteNonQuery();
                 using (var reader = command.ExecuteReader())
+                {
                     while (reader.Read()) { }
+                    Assert.False(reader.NextResult());
+                }
                 profiler.AfterExecute();
             }
             profiler.ConnectionClosing();
@@ -64,6 +68,18 @@ public class QueryProfilerTests
         Assert.Equal(Update, frames[1].Text("SQLQuery"));
         Assert.Equal("Employee", TableName(frames[1]));
         Assert.Equal("1", frames[1].Text("TotalReads"));
+
+        // A connection that the profiler opened itself is closed again after the query.
+        using (var closed = new SqlConnection(StandIn.ConnectionString))
+        {
+            var command = new SqlCommand(Select, closed);
+            command.Parameters.AddWithValue("@id", 10);
+            var profiler = new QueryProfiler(folder, null, ExecutionPlanMode.None, false);
+            profiler.BeforeExecute(new RetrievalQuery(command), null, null);
+            command.ExecuteReader().Close();
+            profiler.AfterExecute();
+            Assert.Equal(ConnectionState.Closed, closed.State);
+        }
     }
 
     [Fact]

@@ -25,8 +25,8 @@ namespace Garbelio.LinqToSQL.Profiler.Filters
         public TableScanFilter(int minTotalPageReads)
             : base()
         {
-            // Only a query whose TotalReads exceeds this value passes; a query with equal reads is
-            // excluded.
+            // Only a query whose TotalReads reaches this value passes; a query with equal reads is
+            // included.
             PageReads = minTotalPageReads;
             PageReadsUsed = true;
         }
@@ -106,7 +106,7 @@ namespace Garbelio.LinqToSQL.Profiler.Filters
             if (PageReadsUsed)
             {
                 if (query.TotalReads.HasValue)
-                    return query.TotalReads.Value > PageReads;
+                    return query.TotalReads.Value >= PageReads;
                 else
                     return false;
             }

@@ -436,7 +436,7 @@ namespace JalroZa.Filters
             if (PageReadsUsed)
             {
                 if (query.TotalReads != null)
-                    return query.TotalReads.Value > this.PageReads;
+                    return query.TotalReads.Value >= this.PageReads;
                 return false;
             }
             return true;
