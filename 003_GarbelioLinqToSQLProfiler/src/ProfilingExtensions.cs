@@ -184,22 +184,22 @@ namespace Garbelio.LinqToSQL.Profiler
             QueryProfiler ret = null;
 
             bool createNew = false;
+            // The profiler is built and registered under the lock, so two threads starting on the
+            // same context at once get the same profiler.
             lock (_activeProfilersLock)
             {
                 if (_activeProfilers.ContainsKey(dc))
                     ret = _activeProfilers[dc];
                 else
+                {
                     createNew = true;
+                    ret = new QueryProfiler(dc, outputPath, filter, executionPlanMode,
+                                            asyncLogging, true, retrieveActualStatement);
+                    _activeProfilers.Add(dc, ret);
+                }
             }
-            // The profiler is built outside the lock, so two threads starting on the same context
-            // at once can both reach here and the second Add throws ArgumentException.
             if (createNew)
             {
-                ret = new QueryProfiler(dc, outputPath, filter, executionPlanMode,
-                                        asyncLogging, true, retrieveActualStatement);
-                lock (_activeProfilersLock)
-                    _activeProfilers.Add(dc, ret);
-
                 // The profiler is attached only after it is registered, so EndProfiling can
                 // already find it.
                 ret.AttachProfiler();
@@ -222,8 +222,8 @@ namespace Garbelio.LinqToSQL.Profiler
             }
             catch (ObjectDisposedException)
             {
-                // If the context is disposed, the profiler is detached directly; in that case its
-                // entry stays in the dictionary.
+                // If the context is disposed, the profiler is detached directly; its entry was
+                // already removed.
                 try
                 {
                     profiler.DetachProfiler();
@@ -248,11 +248,11 @@ namespace Garbelio.LinqToSQL.Profiler
                     if (_activeProfilers.ContainsKey(dc))
                     {
                         QueryProfiler profiler = _activeProfilers[dc];
-                        // The detach and the removal happen under the same lock, so
+                        // The removal and the detach happen under the same lock, so
                         // GetActiveProfiler never returns a profiler that has already been
-                        // detached.
-                        profiler.DetachProfiler();
+                        // detached, and a detach that throws leaves no entry behind.
                         _activeProfilers.Remove(dc);
+                        profiler.DetachProfiler();
                     }
                 }
             }
