@@ -86,14 +86,16 @@ namespace AdventureWorksEF
         {
             using (AdventureWorksEntities e = new AdventureWorksEntities(true))
             {
-                // The birthday is placed in the current year, so only birthdays between tomorrow
-                // and 14 days ahead within this calendar year qualify. A birthday today gives 0
-                // and is excluded.
+                // The birthday is placed in the current year, or else the next one, so only
+                // birthdays between tomorrow and 14 days ahead qualify. A birthday today gives 0
+                // and is excluded. AddYears places a February 29 birthday on February 28 in other
+                // years.
                 var nearBirthdayEmployees = (from emp in e.Employees
                                              let BirthDayDiff = EntityFunctions.DiffDays(DateTime.Now,
-                                                                EntityFunctions.CreateDateTime(DateTime.Now.Year,
-                                                                           emp.BirthDate.Month, emp.BirthDate.Day, 0, 0, 0))
-                                             where BirthDayDiff > 0 && BirthDayDiff <= 14
+                                                                EntityFunctions.AddYears(emp.BirthDate, DateTime.Now.Year - emp.BirthDate.Year))
+                                             let NextBirthDayDiff = EntityFunctions.DiffDays(DateTime.Now,
+                                                                EntityFunctions.AddYears(emp.BirthDate, DateTime.Now.Year + 1 - emp.BirthDate.Year))
+                                             where (BirthDayDiff > 0 && BirthDayDiff <= 14) || NextBirthDayDiff <= 14
                                              select emp).ToList();
                 Debug.Print("{0} employees have birthday in next two weeks. Happy Birthday!", nearBirthdayEmployees.Count.ToString());
             }
