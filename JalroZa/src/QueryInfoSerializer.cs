@@ -109,18 +109,17 @@ namespace JalroZa
                 }
                 else
                 {
-                    DateTime now = queryInfo.QueryContext.StartDateTime;
-                    DateTime utcNow = now.ToUniversalTime();
+                    DateTime utcStart = queryInfo.QueryContext.StartDateTime.ToUniversalTime();
                     // Entries are bucketed by the query's UTC start time. A query started at
                     // 14:05:09.123 UTC goes into <OutputPath>\yyyyMMdd\14\05.
-                    string profilerEntryDirectory = Path.Combine(queryInfo.OutputPath, utcNow.ToString("yyyyMMdd") + @"\" + utcNow.ToString("HH") + @"\" + utcNow.ToString("mm"));
+                    string profilerEntryDirectory = Path.Combine(queryInfo.OutputPath, utcStart.ToString("yyyyMMdd") + @"\" + utcStart.ToString("HH") + @"\" + utcStart.ToString("mm"));
                     if (!Directory.Exists(profilerEntryDirectory))
                     {
                         Directory.CreateDirectory(profilerEntryDirectory);
                     }
                     // For that example the file is named frame_140509_123_ followed by the first 8
                     // characters of EntryID and .L2SProfiler.
-                    string fileName = Path.Combine(profilerEntryDirectory, @"frame_" + utcNow.ToString("HHmmss_fff") + @"_" + queryInfo.EntryID.ToString().Substring(0, 8) + @".L2SProfiler");
+                    string fileName = Path.Combine(profilerEntryDirectory, @"frame_" + utcStart.ToString("HHmmss_fff") + @"_" + queryInfo.EntryID.ToString().Substring(0, 8) + @".L2SProfiler");
                     outputFileStream = new FileStream(fileName, FileMode.Create, FileAccess.Write);
 
                     // dump the execution plan (if any) in a separate file.
@@ -146,8 +145,8 @@ namespace JalroZa
                     stream = outputFileStream;
                 }
 
-                XmlSerializer x = new XmlSerializer(typeof(QueryInformation), @"http://www.garbelio.com/dbmltools/L2SProfiler/" );
-                x.Serialize(stream, queryInfo);
+                XmlSerializer serializer = new XmlSerializer(typeof(QueryInformation), @"http://www.garbelio.com/dbmltools/L2SProfiler/" );
+                serializer.Serialize(stream, queryInfo);
                 stream.Flush();
                 // Closing the GZipStream writes the gzip trailer and closes the underlying stream.
                 // For web output the request body has to be complete before GetResponse is called

@@ -291,14 +291,14 @@ namespace JalroZa
               object val = p.Value;
               if (val is SqlBinary)
               {
-                SqlBinary b = (SqlBinary) val;
-                StringBuilder h = new StringBuilder("0x");
-                foreach (byte b1 in b.Value)
+                SqlBinary binary = (SqlBinary) val;
+                StringBuilder hex = new StringBuilder("0x");
+                foreach (byte octet in binary.Value)
                 {
-                  h.Append(b1.ToString("X2"));
+                  hex.Append(octet.ToString("X2"));
                 }
 
-                val = h.ToString();
+                val = hex.ToString();
               }
 
               string param = string.Format("-- {0}: {1} {2} (Size = {3}; Prec = {4}; Scale = {5}) [{6}]",
@@ -441,7 +441,7 @@ namespace JalroZa
                                 // Each parameter is copied into a new SqlParameter, because one
                                 // SqlParameter instance cannot be added to a second command's
                                 // collection.
-                                getIOStatsCMD.Parameters.Add((new SqlParameter(p.ParameterName, p.SqlDbType, p.Size, p.Direction, p.IsNullable, p.Precision, p.Scale, p.SourceColumn, p.SourceVersion, p.Value)));
+                                getIOStatsCMD.Parameters.Add(new SqlParameter(p.ParameterName, p.SqlDbType, p.Size, p.Direction, p.IsNullable, p.Precision, p.Scale, p.SourceColumn, p.SourceVersion, p.Value));
                               }
                                 using (SqlDataReader dr = getIOStatsCMD.ExecuteReader())
                                 {
@@ -593,7 +593,7 @@ namespace JalroZa
             return decimal.Parse(versionNumber, new System.Globalization.CultureInfo("en-us").NumberFormat);
         }
 
-        private string GetConnectionString(SqlConnection _connection)
+        private string GetConnectionString(SqlConnection connection)
         {
             string conn = null;
             try
@@ -601,14 +601,14 @@ namespace JalroZa
                 // This reads a connection string from non-public SqlClient members so that the
                 // side connections can log in the same way. Any failure, such as a missing member,
                 // falls back to the public ConnectionString.
-                PropertyInfo prop = _connection.GetType().GetProperty("UserConnectionOptions", BindingFlags.Instance | BindingFlags.NonPublic); // Get the modified connection string hashtable
-                object connHashtable = prop.GetValue(_connection, null);
-                MethodInfo connStringMethod = connHashtable.GetType().GetMethod("UsersConnectionString", BindingFlags.Instance | BindingFlags.Public); // Get a refer erence to the conn string method
+                PropertyInfo prop = connection.GetType().GetProperty("UserConnectionOptions", BindingFlags.Instance | BindingFlags.NonPublic); // Get the modified connection string hashtable
+                object connHashtable = prop.GetValue(connection, null);
+                MethodInfo connStringMethod = connHashtable.GetType().GetMethod("UsersConnectionString", BindingFlags.Instance | BindingFlags.Public); // Get a reference to the conn string method
                 conn = (string)connStringMethod.Invoke(connHashtable, new object[] { false }); // Invoke the method and remove redundant info				
             }
             catch
             {
-                conn = _connection.ConnectionString;
+                conn = connection.ConnectionString;
             }
             return conn;
         }
@@ -913,9 +913,9 @@ namespace JalroZa
             if (sqlBeginning.StartsWith("declare"))
             {
                 //If the statement is a TSQL "declare" statement, it MAY include execution of procedures etc. We'll just check for that
-                string sqll = sqlStatement.ToLower();
-                if (sqll.Contains("\nexec") || sqll.Contains("\nupdate") || sqll.Contains("\ninsert") ||
-                    sqll.Contains("\ndelete"))
+                string lowerSql = sqlStatement.ToLower();
+                if (lowerSql.Contains("\nexec") || lowerSql.Contains("\nupdate") || lowerSql.Contains("\ninsert") ||
+                    lowerSql.Contains("\ndelete"))
                 {
                     mayModifyData = true;
                 }
@@ -978,15 +978,11 @@ namespace JalroZa
                 {
                     CurrentFrame.AddTableRead(t);
 
-                    long tempi;
                     // The totals stay null until the first parsed table. Example: tables with 3
                     // and 12 logical reads give TotalReads 15.
-                    tempi = (CurrentFrame.TotalReads == null) ? 0 : (long)CurrentFrame.TotalReads;
-                    CurrentFrame.TotalReads = tempi + t.LogicalReads;
+                    CurrentFrame.TotalReads = (CurrentFrame.TotalReads ?? 0) + t.LogicalReads;
 
-                    long tempi2;
-                    tempi2 = (CurrentFrame.TotalLOBReads == null) ? 0 : (long)CurrentFrame.TotalLOBReads;
-                    CurrentFrame.TotalLOBReads = tempi2 + t.LogicalLOBReads;
+                    CurrentFrame.TotalLOBReads = (CurrentFrame.TotalLOBReads ?? 0) + t.LogicalLOBReads;
 
                 }
                 CurrentFrame.ReadyForSerialization = true;

@@ -266,7 +266,7 @@ namespace JalroZa.Filters
                 // ExecutionPlan must be a node inside a document. An XmlDocument itself has a null
                 // OwnerDocument.
                 XmlDocument doc = query.ExecutionPlan.OwnerDocument;
-                System.Xml.XmlNamespaceManager nsManager = new System.Xml.XmlNamespaceManager(doc.NameTable);
+                XmlNamespaceManager nsManager = new XmlNamespaceManager(doc.NameTable);
                 nsManager.AddNamespace("sqlplan", "http://schemas.microsoft.com/sqlserver/2004/07/showplan");
                 if (query.ExecutionPlan.SelectNodes(xpath, nsManager).Count > 0)
                     return true;
