@@ -32,17 +32,17 @@ namespace Garbelio.LinqToSQL.Profiler
 
         public override void WriteLine(string format, params object[] arg)
         {
-            SqlBinary asbin;
+            SqlBinary binary;
             int i = 0;
 
             foreach (object o in arg)
             {
                 if (o != null && o.GetType() == typeof(SqlBinary))
                 {
-                    asbin = (SqlBinary)o;
+                    binary = (SqlBinary)o;
                     // SqlBinary values are replaced in the caller's array with hex text, e.g.
                     // bytes {1, 171} become "0x01AB", so the formatted log line stays readable.
-                    arg[i] = ("0x" + String.Join(String.Empty, asbin.Value.Select(b => b.ToString("X2")).ToArray()));
+                    arg[i] = "0x" + String.Join(String.Empty, binary.Value.Select(b => b.ToString("X2")).ToArray());
                 }
                 i++;
             }

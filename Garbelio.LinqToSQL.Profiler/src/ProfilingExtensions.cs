@@ -111,7 +111,7 @@ namespace Garbelio.LinqToSQL.Profiler
         /// <remarks>If no settings file is found, the default behavior can be tweaked using parameters provided to this function. Note however that if a settings file is found, any parameters passed to this function are ignored.</remarks>
         public static QueryProfiler BeginProfiling(this DataContext dc, string outputPath, ProfilerFilter filter, ExecutionPlanMode executionPlanMode, bool retrieveActualStatement, bool asyncLogging)
         {
-            Garbelio.LinqToSQL.Profiler.Properties.Settings settings = new Properties.Settings();
+            Properties.Settings settings = new Properties.Settings();
             // When UseSettings is on, the settings replace the output path, the plan mode and
             // async logging, and the filter too if FilterName is set, whatever the caller passed.
             if (settings.UseSettings)

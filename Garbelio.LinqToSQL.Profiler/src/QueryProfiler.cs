@@ -254,19 +254,19 @@ namespace Garbelio.LinqToSQL.Profiler {
         [SuppressMessage("Microsoft.Performance", "CA1804:RemoveUnusedLocals", MessageId = "r")]
         [SuppressMessage("Microsoft.Reliability", "CA2000:DisposeObjectsBeforeLosingScope", MessageId = "c")]
         [SuppressMessage("Microsoft.Reliability", "CA2000:DisposeObjectsBeforeLosingScope", MessageId = "m")]
-        private string GetConnectionString(SqlConnection _connection) {
+        private string GetConnectionString(SqlConnection connection) {
             string connectionString = null;
             try {
                 // After Open, the public ConnectionString can lack the password unless Persist
                 // Security Info is set, and this string is used to open separate connections. Any
                 // failure in the reflection path, including a missing member, falls back to the
                 // public property.
-                PropertyInfo pi = _connection.GetType().GetProperty("UserConnectionOptions", BindingFlags.NonPublic | BindingFlags.Instance);
-                object o = pi.GetValue(_connection, null);
+                PropertyInfo pi = connection.GetType().GetProperty("UserConnectionOptions", BindingFlags.NonPublic | BindingFlags.Instance);
+                object o = pi.GetValue(connection, null);
                 MethodInfo mi = o.GetType().GetMethod("UsersConnectionString", BindingFlags.Instance | BindingFlags.Public);
                 connectionString = (string)mi.Invoke(o, new Object[] { false });
             } catch {
-                connectionString = _connection.ConnectionString;
+                connectionString = connection.ConnectionString;
             }
             return connectionString;
         }
@@ -381,13 +381,13 @@ namespace Garbelio.LinqToSQL.Profiler {
                 } else if (_filterRequiresExecutionPlan && _filterHasPrePlanPostPlanEvaluator) {
                     // If the filter requires the execution plan, and has a IExecutionPlanPreAndPostFilter evaluator
                     // we'll ask it if the statement is valid both before and after the execution plan.
-                    IExecutionPlanPreAndPostFilter epseFilter = (IExecutionPlanPreAndPostFilter)_filter;
-                    if (epseFilter.IsValidBeforePlan(_currentFrame)) { //we still ask the filter if it should be filtered out before the plan.
+                    IExecutionPlanPreAndPostFilter planFilter = (IExecutionPlanPreAndPostFilter)_filter;
+                    if (planFilter.IsValidBeforePlan(_currentFrame)) { //we still ask the filter if it should be filtered out before the plan.
                         if (_retrieveActualStatement) {
                             RetrieveActualSQLStatement();
                         }
                         RetrieveExecutionPlan();
-                        valid = epseFilter.IsValidAfterPlan(_currentFrame);
+                        valid = planFilter.IsValidAfterPlan(_currentFrame);
                     }
                 } else {
                     valid = _filter.IsValid(_currentFrame);
@@ -503,11 +503,11 @@ namespace Garbelio.LinqToSQL.Profiler {
             XmlDocument plan = new XmlDocument();
             try {
                 string sqlStatement = _currentFrame.SQLQuery.Value;
-                var parameterNames = (from qp in _currentFrame.QueryParams select qp.Value).ToArray();
+                var parameters = (from qp in _currentFrame.QueryParams select qp.Value).ToArray();
 
                 using (TransactionScope txScope = new TransactionScope(TransactionScopeOption.Suppress)) {
 
-                    bool returnsXml = false;
+                    bool discardFirstResult = false;
                     string cmdStartPlanTxt = null;
                     string cmdStopPlanTxt = null;
                     // Estimated mode is used whenever the statement may modify data, even when
@@ -516,18 +516,18 @@ namespace Garbelio.LinqToSQL.Profiler {
                     if (_executionPlanMode == ExecutionPlanMode.Estimated || StatementMayModifyData(sqlStatement)) {
                         cmdStartPlanTxt = @"set showplan_xml on;";
                         cmdStopPlanTxt = @"set showplan_xml off;";
-                        returnsXml = false;
+                        discardFirstResult = false;
                         mode = ExecutionPlanMode.Estimated;
                     } else if (_executionPlanMode == ExecutionPlanMode.Actual) {
                         cmdStartPlanTxt = @"set statistics xml on;";
                         cmdStopPlanTxt = @"set statistics xml off;";
-                        returnsXml = true;
+                        discardFirstResult = true;
                         mode = ExecutionPlanMode.Actual;
                     }
 
                     if (!string.IsNullOrEmpty(_connectionString)) {
                         using (SqlConnection connection = new SqlConnection(_connectionString)) {
-                            string resultSql = QueryParameterizer.ParameterizeQuery(sqlStatement, parameterNames, (mode == ExecutionPlanMode.Actual));
+                            string resultSql = QueryParameterizer.ParameterizeQuery(sqlStatement, parameters, (mode == ExecutionPlanMode.Actual));
                             connection.Open();
                             using (SqlTransaction transaction = connection.BeginTransaction(System.Data.IsolationLevel.ReadUncommitted)) {
                                 using (SqlCommand cmdStartPlan = new SqlCommand(cmdStartPlanTxt, connection, transaction)) { 
@@ -537,7 +537,7 @@ namespace Garbelio.LinqToSQL.Profiler {
                                 try {
                                     using (SqlCommand cmd = new SqlCommand(resultSql, connection, transaction)) {
                                         using (SqlDataReader dr = cmd.ExecuteReader()) {
-                                            if (returnsXml) {
+                                            if (discardFirstResult) {
                                                 // With statistics xml on, the statement's own result
                                                 // set comes first and the plan XML follows as the
                                                 // next result set. With showplan_xml the plan is the
@@ -655,11 +655,9 @@ namespace Garbelio.LinqToSQL.Profiler {
                     CurrentFrame.AddTableRead(tableRead);
                     // The totals are null until the first parsed IO line, then accumulate: lines
                     // with 12 and 30 logical reads give TotalReads 42.
-                    long tempVal = CurrentFrame.TotalReads ?? 0;
-                    CurrentFrame.TotalReads = tempVal + tableRead.LogicalReads;
+                    CurrentFrame.TotalReads = (CurrentFrame.TotalReads ?? 0) + tableRead.LogicalReads;
 
-                    tempVal = CurrentFrame.TotalLOBReads ?? 0;
-                    CurrentFrame.TotalLOBReads = tempVal + tableRead.LogicalLOBReads;
+                    CurrentFrame.TotalLOBReads = (CurrentFrame.TotalLOBReads ?? 0) + tableRead.LogicalLOBReads;
                 }
                 CurrentFrame.ReadyForSerialization = true;
             } else if (message.StartsWith("SQL Server parse and compile time")) {

@@ -13,7 +13,6 @@ namespace Garbelio.LinqToSQL.Profiler.Filters
         /// includes any query performing a scan.
         /// </summary>
         public TableScanFilter()
-            : base()
         {
         }
 
@@ -23,7 +22,6 @@ namespace Garbelio.LinqToSQL.Profiler.Filters
         /// </summary>
         /// <param name="minTotalPageReads">The minimum number of reads required to include a query</param>
         public TableScanFilter(int minTotalPageReads)
-            : base()
         {
             // Only a query whose TotalReads reaches this value passes; a query with equal reads is
             // included.
@@ -125,12 +123,12 @@ namespace Garbelio.LinqToSQL.Profiler.Filters
             // The row threshold is appended as a second predicate on the same scan nodes, so a
             // scan only counts when its own EstimateRows reaches ScanRows; with ScanRows 1000 the
             // suffix reads [@EstimateRows >= 1000].
-            string XPath = "//*[@PhysicalOp='Clustered Index Scan' or @PhysicalOp='Table Scan' or @PhysicalOp='Remote Scan']"
+            string xpath = "//*[@PhysicalOp='Clustered Index Scan' or @PhysicalOp='Table Scan' or @PhysicalOp='Remote Scan']"
                     +  (ScanRowsUsed ? "[@EstimateRows >= " + ScanRows.ToString() + "]" : string.Empty);
 
             // ExecutionPlan is dereferenced without a check, so this method must only be called
             // once the plan has been obtained.
-            return query.ExecutionPlan.SelectNodes(XPath).Count > 0;
+            return query.ExecutionPlan.SelectNodes(xpath).Count > 0;
         }
 
     }
