@@ -678,9 +678,9 @@ Public Class AdventureWorksDataContext
      MyClass.New()
      If disconnect Then DeferredLoadingEnabled = False
      If enableProfiling Then
-       Dim profilerSamplSavePath As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "L2SProfiler\Samples")
+       Dim profilerSampleSavePath As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "L2SProfiler\Samples")
 
-       _profiler = Me.BeginProfiling(profilerSamplSavePath, Nothing, Garbelio.LinqToSQL.Profiler.ExecutionPlanMode.Actual, True)
+       _profiler = Me.BeginProfiling(profilerSampleSavePath, Nothing, Garbelio.LinqToSQL.Profiler.ExecutionPlanMode.Actual, True)
        AddHandler _profiler.LogError, AddressOf L2SProfiler_LogError
      End If
    End Sub
