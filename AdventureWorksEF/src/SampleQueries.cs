@@ -48,17 +48,17 @@ namespace AdventureWorksEF
                                                             (byte)OrderStatus.Rejected};
                 // Filtering, grouping and summing are translated to SQL, and only the per-date
                 // totals come back from the database.
-                var monthlyOrders = (from soh in e.SalesOrderHeaders
-                                     where soh.Address1.PostalCode == postalCode &&
-                                           soh.OrderDate >= fromDate && soh.OrderDate <= untilDate &&
-                                           !orderStatusXcl.Contains(soh.Status)
-                                     group soh by soh.OrderDate into sg
-                                     select new {
-                                         // Grouping is on the full OrderDate value, so orders on
-                                         // the same day at different times form separate rows.
-                                         OrderDate = sg.Key,
-                                         TotalAmount = sg.Sum(s => s.TotalDue)
-                                     }).ToList();
+                var totalsPerOrderDate = (from soh in e.SalesOrderHeaders
+                                          where soh.Address1.PostalCode == postalCode &&
+                                                soh.OrderDate >= fromDate && soh.OrderDate <= untilDate &&
+                                                !orderStatusXcl.Contains(soh.Status)
+                                          group soh by soh.OrderDate into sg
+                                          select new {
+                                              // Grouping is on the full OrderDate value, so orders on
+                                              // the same day at different times form separate rows.
+                                              OrderDate = sg.Key,
+                                              TotalAmount = sg.Sum(s => s.TotalDue)
+                                          }).ToList();
             }
         }
 
@@ -115,12 +115,12 @@ namespace AdventureWorksEF
                                                             (byte)OrderStatus.Rejected};
                 // Any() yields each salesperson once, however many matching orders or order lines
                 // they have.
-                var notTerminatedSalesPersons = (from sp in e.SalesPersons
-                                                 where sp.SalesOrderHeaders.Any(soh =>
-                                                              soh.SalesOrderDetails.Any(sod => sod.ProductID == productID) &&
-                                                              soh.OrderDate >= fromDate && soh.OrderDate <= untilDate &&
-                                                              !orderStatusXcl.Contains(soh.Status))
-                                                select new { sp.Employee.Id, sp.Employee.Contact.FirstName, sp.Employee.Contact.LastName }).ToList();
+                var salesPersonsWhoSoldProduct = (from sp in e.SalesPersons
+                                                  where sp.SalesOrderHeaders.Any(soh =>
+                                                               soh.SalesOrderDetails.Any(sod => sod.ProductID == productID) &&
+                                                               soh.OrderDate >= fromDate && soh.OrderDate <= untilDate &&
+                                                               !orderStatusXcl.Contains(soh.Status))
+                                                 select new { sp.Employee.Id, sp.Employee.Contact.FirstName, sp.Employee.Contact.LastName }).ToList();
             }
         }
 
@@ -196,8 +196,8 @@ namespace AdventureWorksEF
                 int numberOfEmployees = e.Employees.Count();
                 // Sum and Average run as single aggregate queries in the database without loading
                 // order rows.
-                decimal t = e.SalesOrderHeaders.Sum(so => so.TotalDue);
-                decimal a = e.SalesOrderHeaders.Average(so => so.TotalDue);
+                decimal totalDue = e.SalesOrderHeaders.Sum(so => so.TotalDue);
+                decimal averageDue = e.SalesOrderHeaders.Average(so => so.TotalDue);
             }
         }
 
